@@ -1,0 +1,14 @@
+Option Explicit On
+Option Strict Off
+
+Imports System.Windows.Forms
+Imports Microsoft.VisualBasic.FileIO
+
+Module GlobalVariables
+
+    ''' <summary>
+    ''' Public and not a constant, so any code can reassign it at runtime.
+    ''' </summary>
+    Public SURbaud As Integer = 38400
+
+End Module
