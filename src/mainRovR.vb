@@ -267,7 +267,6 @@ Public Class mainRovR
             serialPort.Close()
         Catch ex As Exception
         End Try
-        Application.Exit()
     End Sub
 
     Private Sub ReProgramRovRToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ReProgramRovRToolStripMenuItem.Click
@@ -279,7 +278,6 @@ Public Class mainRovR
         Dim i As Integer
 
 
-        SemaPhore = True
         ' The comparison is case-sensitive, so only "YES" exactly continues.
         sInput = InputBox("Are you Sure? If so, type YES", "About to Re-Program RovR")
         If sInput <> "YES" Then
@@ -303,6 +301,7 @@ Public Class mainRovR
             MessageBox.Show(ex.Message) 'file not in DIR
             Return
         End Try
+        SemaPhore = True
         Try
             If RovRstatus = "Connected" Then
                 RovRcommand("x")
@@ -378,6 +377,7 @@ Public Class mainRovR
             MsgBox("Program Complete, wait for LED flash before proceding")
             RovRstatus = "Connected"
             ResetAndRefresh()
+            ToolStripStatusRovR.Text = RovRstatus
 
         Catch ex As Exception
             MessageBox.Show(ex.Message)
