@@ -118,11 +118,11 @@ Public Class mainRovR
             Threading.Thread.Sleep(20)
 
             rcount = serialPort.BytesToRead
-            ' Waits until BytesToRead stops growing between two 20 ms samples, for at most about
-            ' 200 ms, so the whole reply is read in one call.
+            ' Waits, once the reply has begun, until BytesToRead stops growing between two 20 ms
+            ' samples, for at most about 200 ms, so the whole reply is read in one call.
             For i = 1 To 10
                 Threading.Thread.Sleep(20)
-                If serialPort.BytesToRead = rcount Then
+                If rcount > 0 And serialPort.BytesToRead = rcount Then
                     Exit For
                 End If
             Next
@@ -308,6 +308,7 @@ Public Class mainRovR
             End If
 
             If MsgBox("Wait for RovR-LED solid on before proceding", MsgBoxStyle.OkCancel) = MsgBoxResult.Cancel Then
+                SemaPhore = False
                 Return
             End If
             RecordNumber = 0
@@ -380,8 +381,9 @@ Public Class mainRovR
             ToolStripStatusRovR.Text = RovRstatus
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message)
+            FileClose(1)
             RovRstatus = "Error"
+            MessageBox.Show(ex.Message)
             Me.Refresh()
         End Try
         Me.Refresh()
@@ -623,8 +625,9 @@ Public Class mainRovR
             MessageBox.Show("No Serial Ports Available!")
             Return returnstatus
         End If
-        ' comsel is an index into the sorted list, reused to preselect the previously chosen port.
-        If comsel = -1 Then
+        ' comsel is an index into the sorted list, reused to preselect the previously chosen port
+        ' while the list still reaches it.
+        If comsel = -1 Or comsel >= portForm.ddPort.Items.Count Then
             portForm.ddPort.SelectedIndex = 0
         Else
             portForm.ddPort.SelectedIndex = comsel

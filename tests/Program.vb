@@ -37,14 +37,17 @@ Module Program
     ' Ends the program through File > Exit, and the stand-in with its input.
     Public Sub [Stop]()
         If ui IsNot Nothing AndAlso ui.IsAlive Then
-            Click(Program.Main().ExitToolStripMenuItem)
+            Click(Running().ExitToolStripMenuItem)
             ui.Join()
         End If
-        If standIn IsNot Nothing Then
-            standIn.StandardInput.Close()
-            standIn.WaitForExit()
-            standIn = Nothing
-        End If
+        If standIn IsNot Nothing Then Unplug()
+    End Sub
+
+    ' Ends the stand-in, as when the receiver's adapter is pulled out; Main starts it again.
+    Public Sub Unplug()
+        standIn.StandardInput.Close()
+        standIn.WaitForExit()
+        standIn = Nothing
     End Sub
 
     ' Starts the program and the stand-in anew, not connected.
@@ -56,6 +59,7 @@ Module Program
     ' The program's main form, started when it is not running.
     Public Function Main() As mainRovR
         If standIn Is Nothing Then
+            Dim printed As Integer = Received().Count
             standIn = New Process()
             standIn.StartInfo = New ProcessStartInfo("mono", IO.Path.Combine(IO.Path.GetDirectoryName(GetType(Program).Assembly.Location), "ReceiverStandIn.exe") + " " + Port) With {
                 .UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True}
@@ -67,7 +71,7 @@ Module Program
             standIn.Start()
             standIn.BeginOutputReadLine()
             standIn.StandardInput.AutoFlush = True
-            WaitFor(Function() Received().Count > 0)
+            WaitFor(Function() Received().Count > printed)
         End If
         If ui Is Nothing OrElse Not ui.IsAlive Then
             ui = New Threading.Thread(
@@ -98,13 +102,18 @@ Module Program
         Return main
     End Function
 
+    ' The main form of the program that runs, with or without the stand-in.
+    Private Function Running() As mainRovR
+        Return Application.OpenForms("mainRovR")
+    End Function
+
     ' Does the work on the program's own thread.
     Public Function OnUi(work As Func(Of Object)) As Object
-        Return Program.Main().Invoke(work)
+        Return Running().Invoke(work)
     End Function
 
     Public Sub OnUi(work As Action)
-        Program.Main().Invoke(work)
+        Running().Invoke(work)
     End Sub
 
     ' How many times the stand-in has received the command.
@@ -114,7 +123,7 @@ Module Program
 
     ' Clicks as a user does: the click runs on, through any dialog it opens.
     Public Sub Click(target As Object)
-        clicks.Add(Program.Main().BeginInvoke(New Action(AddressOf target.PerformClick)))
+        clicks.Add(Running().BeginInvoke(New Action(AddressOf target.PerformClick)))
     End Sub
 
     ' Waits until every click has run to its end.
