@@ -86,7 +86,7 @@ Module Program
             ui.IsBackground = True
             ui.Start()
         End If
-        Return WaitFor(Function() Application.OpenForms("mainRovR"))
+        Return WaitFor(Function() Running())
     End Function
 
     ' The main form, connected to the stand-in through connectForm when it is not.
