@@ -337,14 +337,13 @@ Public Class mainRovR
 
                     i = 0
 
-                    ' 19 is XOFF and 17 is XON, matching the class constants. After XOFF the next
-                    ' record waits up to 200 x 2 ms for XON.
-                    If inbyteLocal = 19 Then      'xoff received wait for xon
+                    ' After XOFF the next record waits up to 200 x 2 ms for XON.
+                    If inbyteLocal = XOFF Then      'xoff received wait for xon
                         For i = 1 To 200
                             Threading.Thread.Sleep(2)
                             If serialPort.BytesToRead = 0 Then Continue For
                             inbyteLocal = serialPort.ReadByte()
-                            If inbyteLocal <> 17 Then Continue For 'if not xon continue
+                            If inbyteLocal <> XON Then Continue For 'if not xon continue
                             Exit For
                         Next
                         ' The loop only finishes with i = 201 when no XON arrived; Exit For leaves
