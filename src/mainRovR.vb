@@ -19,7 +19,7 @@ Public Class mainRovR
     Private tick2 As Integer = 0
     Private rcount As Integer
     Private inbyte As Byte
-    Private pChar As Char = ChrW(Asc("p"))
+    Private pChar As Char = "p"c
     Public EEimage(256) As Short
     Private EE_PIMIN As Byte = 17
     Private EE_PIMAX As Byte = 18
@@ -176,7 +176,7 @@ Public Class mainRovR
         serialPort.DiscardInBuffer()
         serialPort.Write(ChrW(27))
         Try
-            inbyte = CByte(serialPort.ReadByte())
+            inbyte = serialPort.ReadByte()
         Catch    ' clear character from buffer
         End Try
         Try
@@ -680,7 +680,7 @@ Public Class mainRovR
         RovRcommand(cmdstr)
         ' Only the local image is updated; the device is not read back.
         EEimage(EE_GAIN) = val1
-        RovRgain = CType(EEimage(EE_GAIN), Int16)
+        RovRgain = EEimage(EE_GAIN)
         Threading.Thread.Sleep(200)
     End Sub
 
