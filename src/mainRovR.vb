@@ -110,10 +110,9 @@ Public Class mainRovR
     Function ReadEE(address As String) As String 'address must be even and 4 hex chars
         instring = ""
         Dim i As Int32
-        Dim instring2 As String = "w<" + address
 
         Try
-            RovRcommand(instring2)
+            RovRcommand("w<" + address)
 
             Threading.Thread.Sleep(20)
 
@@ -130,8 +129,7 @@ Public Class mainRovR
             instring = ""
             If serialPort.BytesToRead > 3 Then
                 serialPort.Read(readbuffer, 0, rcount)
-                Dim j As Integer = rcount
-                For i = 1 To j
+                For i = 1 To rcount
                     If readbuffer(i - 1) <> ChrW(10) And readbuffer(i - 1) <> ChrW(13) Then
                         instring = instring + readbuffer(i - 1)
                     End If
@@ -154,10 +152,9 @@ Public Class mainRovR
     End Function
 
     Sub WriteEE(address As String, data As String) 'address and data must be even and 4 hex chars
-        Dim instring2 As String = "w>" + address + data
         Cursor = Cursors.WaitCursor
 
-        RovRcommand(instring2)
+        RovRcommand("w>" + address + data)
         Cursor = Cursors.Default
     End Sub
 
@@ -451,7 +448,7 @@ Public Class mainRovR
     End Sub
 
     Private Sub ParseDump()
-        Dim i, j, k, ss As Short
+        Dim i, j, k As Short
         Dim frhex As String
         SemaPhore = True
 
@@ -471,8 +468,7 @@ Public Class mainRovR
             If serialPort.BytesToRead > 3 Then
                 serialPort.Read(readbuffer, 0, rcount)
             End If
-            ss = rcount
-            For i = 1 To ss
+            For i = 1 To rcount
                 ' CR becomes a space instead of being dropped so the text keeps the fixed column
                 ' layout used below.
                 If readbuffer(i - 1) = ChrW(13) Then
@@ -516,8 +512,7 @@ Public Class mainRovR
             serialPort.Read(readbuffer, 0, rcount)
         End If
         instring = ""
-        ss = rcount
-        For i = 1 To ss
+        For i = 1 To rcount
             ' Replacing CR with a space keeps each dump row at exactly 53 characters, which the
             ' index formula depends on.
             If readbuffer(i - 1) = ChrW(13) Then
@@ -640,8 +635,6 @@ Public Class mainRovR
         End If
 
         If serialPort.IsOpen = True Then serialPort.Close()
-        i = GlobalVariables.SURbaud
-
         Try
             With serialPort
                 .PortName = portForm.ddPort.Text
@@ -672,12 +665,10 @@ Public Class mainRovR
 
     Private Sub GainTB_Scroll(sender As Object, e As EventArgs) Handles GainTB.Scroll
         Dim val1 As Byte
-        Dim cmdstr As String
         val1 = GainTB.Value
         GainLabel.Text = Convert.ToString(val1)
         ' The gain is 0..15, so Hex gives one digit and the command is "g0" to "gF".
-        cmdstr = "g" + Hex(val1)
-        RovRcommand(cmdstr)
+        RovRcommand("g" + Hex(val1))
         ' Only the local image is updated; the device is not read back.
         EEimage(EE_GAIN) = val1
         RovRgain = EEimage(EE_GAIN)
