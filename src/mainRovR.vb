@@ -197,7 +197,7 @@ Public Class mainRovR
 
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
         Dim val1 As Integer
-        Dim tabdelay As Integer = 4
+        Dim tagdelay As Integer = 4
         '   if we are connected and not in a semaphore(disconnected times) then do work
 
         If Not RovRstatus = "Connected" Then
@@ -210,7 +210,7 @@ Public Class mainRovR
             Return
         End If
 
-        ' TagTimer counts ticks since the last tag line; at 100 ms per tick, tabdelay = 4 keeps
+        ' TagTimer counts ticks since the last tag line; at 100 ms per tick, tagdelay = 4 keeps
         ' the highlight for about 400 ms.
         If TagTimer > 0 Then
             TagTimer -= 1
@@ -234,20 +234,20 @@ Public Class mainRovR
                     SSProgressBar.Value = val1
                     SSProgressBar.ForeColor = Color.Yellow
                     If val1 > 50 Then SSProgressBar.ForeColor = Color.Green
-                    TagTimer = tabdelay
+                    TagTimer = tagdelay
                     If OKtoPing = True And MuteCB.Checked = False Then My.Computer.Audio.Play(PingPath)
                 End If
                 If Mid(instring, 1, 3) = "ID=" Then  'ID detected
                     ID_PI_value.Text = Mid(instring, 4)
                     IDlabel.Text = "ID:"
                     IDlabel.ForeColor = Color.Red
-                    TagTimer = tabdelay
+                    TagTimer = tagdelay
                 End If
                 If Mid(instring, 1, 3) = "PI=" Then 'PI detected
                     ID_PI_value.Text = Mid(instring, 4)
                     IDlabel.Text = "PI:"
                     IDlabel.ForeColor = Color.Red
-                    TagTimer = tabdelay
+                    TagTimer = tagdelay
                 End If
 
                 ' Do not discard buffer, may have other stuff in it
