@@ -1,9 +1,6 @@
 Option Explicit On
 Option Strict Off
 
-Imports System.Windows.Forms
-Imports Microsoft.VisualBasic.FileIO
-
 Module GlobalVariables
 
     ''' <summary>
